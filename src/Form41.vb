@@ -186,7 +186,7 @@ Public Class Form41
             rrp = 204
             xxp = rnd.Next(1, 6) * 12
             ix = 12
-            ix2 = 3
+            ix2 = 5
             iy = 9
             iy2 = 13
             iz = 15
@@ -227,7 +227,7 @@ Public Class Form41
             xxp = rnd.Next(1, 4) * 8
             ix = 8
             ix2 = 15
-            iy = 16
+            iy = 6
             iy2 = 17
             iz = 10
         ElseIf mk >= 20 And mk <= 21 Then

@@ -1832,7 +1832,7 @@ Public Class Form51
                 p1 = 21 : h1 = 20 : h2 = 29
                 baip = rnd.Next(3, 5)
                 h3 = 4 * baip : h4 = 3 * baip : a3 = 5 * baip
-                xxp = 24
+                xxp = 21
             Case 6
                 rrp = 240
                 p1 = 15 : h1 = 8 : h2 = 17
