@@ -2311,12 +2311,15 @@ Public Class Form31
     End Sub
 
     ''' <summary>
-    ''' Closes the default instances of Form2, Form32 and Form33 together with this form.
+    ''' Closes the default instances of Form2, Form32, Form33, Form35 and Form36 together with this
+    ''' form.
     ''' </summary>
     Private Sub Form31_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         Form2.Close()
         Form32.Close()
         Form33.Close()
+        Form35.Close()
+        Form36.Close()
     End Sub
 
 

@@ -83,8 +83,8 @@ Public Class Form31Tests
         Assert.False(Same(turned, withLengths))
         Press(v, "Button2")
         Assert.True(Same(turned, Picture(v)))
-        v.Close()
         f.Close()
+        Assert.False(v.Visible)
     End Sub
 
     <Fact>
@@ -109,8 +109,8 @@ Public Class Form31Tests
         Dim told = Answer(Sub() Press(v, "Button5"), DialogResult.OK)
         Assert.Contains("入力値は-180以上,180以下", told.Single())
         Assert.True(Same(typed, Picture(v)))
-        v.Close()
         f.Close()
+        Assert.False(v.Visible)
     End Sub
 
     <Fact>
