@@ -129,6 +129,26 @@ Public Class RevolutionTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Form41's answer sheet writes a volume over 3 as a fraction, and a whole one as it is.
+    ''' </summary>
+    <Fact>
+    Sub AnswerSheetWritesVolumesInThirdsAsFractions()
+        Dim f = Forms.Form41
+        Dim sheets As New List(Of Bitmap)
+        For Each denominator In {1, 3}
+            f.monkota(13) = 1000
+            f.monkota(14) = denominator
+            Forms.Form43.Show()
+            sheets.Add(Picture(Forms.Form43))
+            Forms.Form43.Close()
+        Next
+        Dim rows1To5 As New Rectangle(0, 0, 495, 210)
+        Assert.True(Same(sheets(0).Clone(rows1To5, sheets(0).PixelFormat), sheets(1).Clone(rows1To5, sheets(1).PixelFormat)))
+        Assert.False(Same(sheets(0), sheets(1)))
+        f.Close()
+    End Sub
+
     Shared Sub RightTriangle(leg1 As Integer, leg2 As Integer, slant As Integer)
         Assert.Equal(slant * slant, leg1 * leg1 + leg2 * leg2)
     End Sub
