@@ -16,11 +16,15 @@ Public Class Form32
 
     ''' <summary>
     ''' Scales the sheet by one factor into the page's margin bounds, so it keeps its proportions.
+    ''' A copy is printed and disposed here: on Mono the print job keeps a link to the bitmap it
+    ''' draws, and the practice window's canvas, left to the finalizer with its Graphics, then
+    ''' crashed the program once that window was closed.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs)
         Dim m As Rectangle = e.MarginBounds
-        Dim sheet As Image = PictureBox1.Image
-        Dim rate As Single = Math.Min(m.Width / sheet.Width, m.Height / sheet.Height)
-        e.Graphics.DrawImage(sheet, m.X, m.Y, sheet.Width * rate, sheet.Height * rate)
+        Using sheet As New Bitmap(PictureBox1.Image)
+            Dim rate As Single = Math.Min(m.Width / sheet.Width, m.Height / sheet.Height)
+            e.Graphics.DrawImage(sheet, m.X, m.Y, sheet.Width * rate, sheet.Height * rate)
+        End Using
     End Sub
 End Class

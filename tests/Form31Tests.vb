@@ -137,15 +137,23 @@ Public Class Form31Tests
         Assert.False(Forms.Form33.Visible)
     End Sub
 
+    ''' <summary>
+    ''' After the print, the closed window and its sheet are collected without harm: on Mono this
+    ''' crashed the program about every second time when the sheet itself was printed.
+    ''' </summary>
     <Fact>
     Sub SheetPrintsOnOnePage()
-        Dim f = Forms.Form31
-        f.Show()
-        Press(f, "Button8")
-        Dim before = Pdfs().Length
-        Answer(Sub() Press(Forms.Form32, "Button1"), DialogResult.OK)
-        Assert.True(NewPdf(before))
-        f.Close()
+        For i As Integer = 1 To 5
+            Dim f = Forms.Form31
+            f.Show()
+            Press(f, "Button8")
+            Dim before = Pdfs().Length
+            Answer(Sub() Press(Forms.Form32, "Button1"), DialogResult.OK)
+            Assert.True(NewPdf(before))
+            f.Close()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+        Next
     End Sub
 
     <Fact>
