@@ -71,9 +71,11 @@ Public Class Form33
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' The button is hidden and the background turned white before PrintForm, because the
-        ' capture happens inside it. Both are restored afterwards.
+        ' capture happens inside it, and the form is repainted so the capture shows them. Both are
+        ' restored afterwards.
         Button1.Hide()
         BackColor = Color.White
+        Refresh()
         PrintForm(Me)
         BackColor = SystemColors.Control
         Button1.Show()

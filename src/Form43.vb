@@ -23,6 +23,7 @@ Public Class Form43
         ' As in Form53, the capture is taken without the button and on white.
         Button1.Hide()
         BackColor = Color.White
+        Refresh()
         Form53.PrintForm(Me)
         BackColor = SystemColors.Control
         Button1.Show()

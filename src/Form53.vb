@@ -73,9 +73,11 @@ Public Class Form53
         e.Graphics.DrawImage(Me.memoryImage, 75, 75)
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' The button and background are changed only for the capture, then restored.
+        ' The button and background are changed only for the capture, and repainted before it, then
+        ' restored.
         Button1.Hide()
         Me.BackColor = Color.White
+        Me.Refresh()
         PrintForm(Me) '印刷
         Me.BackColor = SystemColors.Control
         Button1.Show()

@@ -163,8 +163,12 @@ Public Class Form31Tests
         Press(f, "Button8")
         Dim answers = Forms.Form33
         Dim before = Pdfs().Length
+        ' The sheet is painted on the screen, as it is by the time a user presses 印刷.
+        Pump(500)
         Answer(Sub() Press(answers, "Button1"), DialogResult.OK)
         Assert.True(NewPdf(before))
+        ' The capture is taken on white, so only the text and the notes' own colours are printed.
+        Assert.True(Covered(PrintedPage()) < 0.4)
         ' The button and the colour are put back after the capture.
         Assert.True(answers.Button1.Visible)
         Assert.Equal(SystemColors.Control, answers.BackColor)

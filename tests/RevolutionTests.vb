@@ -121,8 +121,10 @@ Public Class RevolutionTests
             Assert.True(p.Item3.Visible)
             Assert.True(HasDrawing(Picture(p.Item3)))
             Dim before = Pdfs().Length
+            Pump(500)
             Answer(Sub() Press(p.Item3, "Button1"), DialogResult.OK)
             Assert.True(NewPdf(before))
+            Assert.True(Covered(PrintedPage()) < 0.4)
             f.Close()
             Assert.False(p.Item2.Visible)
             Assert.False(p.Item3.Visible)

@@ -128,6 +128,25 @@ Module Ui
     End Function
 
     ''' <summary>
+    ''' The first page of the newest PDF that the printer stand-in wrote, at 50 dpi. Waits up to 30
+    ''' seconds for the file to be whole.
+    ''' </summary>
+    Function PrintedPage() As Bitmap
+        Dim pdf = Pdfs().OrderBy(Function(p) IO.File.GetLastWriteTime(p)).Last()
+        Dim png = IO.Path.GetTempFileName()
+        For i As Integer = 1 To 120
+            Using run = Diagnostics.Process.Start("pdftoppm", "-r 50 -png -singlefile """ & pdf & """ """ & png & """")
+                run.WaitForExit()
+                If run.ExitCode = 0 Then Exit For
+            End Using
+            Threading.Thread.Sleep(250)
+        Next
+        Using page As New Bitmap(png & ".png")
+            Return New Bitmap(page)
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Lets the windows handle what is queued for them.
     ''' </summary>
     Sub Pump(Optional ms As Integer = 50)
