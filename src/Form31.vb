@@ -1222,8 +1222,8 @@ Public Class Form31
         Dim hen1, hen2, hen3, hen4 As Integer
         ' Pixel half-lengths are multiples of 10: hen1 and hen2 run from 80 to 130, hen3 from 40
         ' to 90, hen4 from 50 to 120.
-        hen1 = 10 * rnd.Next(8, 10 + 6)
-        hen2 = 10 * rnd.Next(8, 10 + 6)
+        hen1 = 10 * rnd.Next(8, 8 + 6)
+        hen2 = 10 * rnd.Next(8, 8 + 6)
         hen3 = 10 * rnd.Next(4, 4 + 6)
         hen4 = 10 * rnd.Next(5, 5 + 8)
 

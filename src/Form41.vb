@@ -58,7 +58,7 @@ Public Class Form41
     ''' they redraw only up to ap.
     ''' </summary>
     Dim zuhyouji As Boolean
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         mon1()
@@ -392,9 +392,9 @@ Public Class Form41
     Sub kaiten6zu()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -454,14 +454,16 @@ Public Class Form41
             g.FillPolygon(b2, ppu)
 
             PictureBox1.Image = img
+            b1.Dispose()
+            b2.Dispose()
         Next
     End Sub
     Sub kaiten61()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -521,6 +523,8 @@ Public Class Form41
             g.FillPolygon(b2, ppu)
             Wait(100)
             PictureBox1.Image = img
+            b1.Dispose()
+            b2.Dispose()
         Next
     End Sub
     ''' <summary>
@@ -531,9 +535,9 @@ Public Class Form41
     Sub kaiten6()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -590,6 +594,8 @@ Public Class Form41
             Dim b2 As New SolidBrush(Color.FromArgb(30, i * 2, 0, 100))
             ppu = {q1, q2, q3, q4}
             g.FillPolygon(b2, ppu)
+            b1.Dispose()
+            b2.Dispose()
         Next
         PictureBox1.Image = img
     End Sub
@@ -695,9 +701,9 @@ Public Class Form41
     Sub kaiten5()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         nan = 0
         Do
@@ -755,6 +761,8 @@ Public Class Form41
             ppu = {q1, q2, q3, q4}
             g.FillPolygon(b1, ppo)
             g.FillPolygon(b2, ppu)
+            b1.Dispose()
+            b2.Dispose()
         Next
         PictureBox1.Image = img
 
@@ -762,9 +770,9 @@ Public Class Form41
     Sub kaiten51zu()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
         nan = 0
@@ -825,15 +833,17 @@ Public Class Form41
             g.FillPolygon(b1, ppo)
             g.FillPolygon(b2, ppu)
             PictureBox1.Image = img
+            b1.Dispose()
+            b2.Dispose()
         Next
 
     End Sub
     Sub kaiten51()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
         nan = 0
@@ -895,6 +905,8 @@ Public Class Form41
             g.FillPolygon(b2, ppu)
             Wait(100)
             PictureBox1.Image = img
+            b1.Dispose()
+            b2.Dispose()
         Next
 
     End Sub
@@ -962,9 +974,9 @@ Public Class Form41
     Sub enkaiten()
         Dim a(75, 36), b(75, 36), c(75, 36) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
 
         nan = 0
@@ -1020,14 +1032,15 @@ Public Class Form41
 
                 PictureBox1.Image = img
             Next
+            b1.Dispose()
         Next
     End Sub
     Sub enkaiten1zu()
         Dim a(75, 36), b(75, 36), c(75, 36) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -1083,6 +1096,7 @@ Public Class Form41
                 g.FillPolygon(b1, cv2, FillMode.Winding)
 
                 PictureBox1.Image = img
+                b1.Dispose()
             Next
 
         Next
@@ -1090,9 +1104,9 @@ Public Class Form41
     Sub enkaiten1()
         Dim a(75, 36), b(75, 36), c(75, 36) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -1144,6 +1158,7 @@ Public Class Form41
                 cv2(3).Y = b(j + 1, m)
                 g.FillPolygon(b1, cv2, FillMode.Winding)
                 PictureBox1.Image = img
+                b1.Dispose()
             Next
             Wait(100)
         Next
@@ -1662,9 +1677,9 @@ Public Class Form41
 
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -1724,6 +1739,7 @@ Public Class Form41
             g.FillPolygon(b2, p5)
 
             PictureBox1.Image = img
+            b2.Dispose()
         Next
     End Sub
 
@@ -1731,9 +1747,9 @@ Public Class Form41
 
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         Dim gan As Integer = zan
 
@@ -1783,15 +1799,16 @@ Public Class Form41
             g.FillPolygon(b2, p5)
 
             PictureBox1.Image = img
+            b2.Dispose()
         Next
     End Sub
 
     Sub kaiten()
         Dim a(75, 4), b(75, 4), c(75, 4) As Integer
         Dim rx(3), rz(3), ry(3) As Integer
-        Dim zan As Integer = Integer.Parse(TextBox1.Text)
-        Dim xan As Integer = Integer.Parse(TextBox2.Text)
-        Dim yan As Integer = Integer.Parse(TextBox3.Text)
+        Dim zan As Integer = Val(TextBox1.Text)
+        Dim xan As Integer = Val(TextBox2.Text)
+        Dim yan As Integer = Val(TextBox3.Text)
         Dim nan As Integer
         nan = 0
 
@@ -1843,6 +1860,7 @@ Public Class Form41
 
             g.FillPolygon(b2, p5)
 
+            b2.Dispose()
         Next
         PictureBox1.Image = img
     End Sub
@@ -1904,8 +1922,9 @@ Public Class Form41
         ' Setting the text fires TextBox1_TextChanged. The bar range -200..200 always passes that
         ' check.
         TextBox1.Text = VScrollBar1.Value
-        ' This converts text to Integer, so TextBox4 must hold a number.
-        ap = TextBox4.Text
+        ' TextBox4_TextChanged keeps ap at the last sweep in 0..355, so a box left empty or out of
+        ' range is set back to it here.
+        TextBox4.Text = ap
 
 
         Select Case monnum
@@ -1940,7 +1959,7 @@ Public Class Form41
         ' VScrollBar2 and VScrollBar3 start at 0, while TextBox2 and TextBox3 start at -90 and
         ' -180. The first move of a bar replaces the box value with the bar's own value.
         TextBox2.Text = VScrollBar2.Value
-        ap = TextBox4.Text
+        TextBox4.Text = ap
         Select Case monnum
             Case 1 To 3
                 If (zuhyouji = True) Then
@@ -1970,7 +1989,7 @@ Public Class Form41
     End Sub
     Private Sub VScrollBar3_ValueChanged(sender As Object, e As EventArgs) Handles VScrollBar3.ValueChanged
         TextBox3.Text = VScrollBar3.Value
-        ap = TextBox4.Text
+        TextBox4.Text = ap
 
         Select Case monnum
             Case 1 To 3
@@ -2208,7 +2227,8 @@ Public Class Form41
 
     ''' <summary>
     ''' Digits, Backspace and '-' pass at any position. Pasted text and empty boxes are not filtered
-    ''' here, and the Integer.Parse calls in the drawing routines need a whole number in TextBox1–3.
+    ''' here. The drawing routines read TextBox1–3 with Val, which takes an empty box or a lone '-'
+    ''' as 0 and stops at a '-' inside the digits.
     ''' </summary>
     Private Sub TextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress, TextBox2.KeyPress, TextBox3.KeyPress, TextBox4.KeyPress
         If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back AndAlso e.KeyChar <> "-"c Then

@@ -2,7 +2,7 @@ Public Class Form51
     ''' <summary>
     ''' Millisecond counter, used only by Wait.
     ''' </summary>
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     ''' <summary>
     ''' Print sheet layout: two 480 px figures per row at x = 150 and 800, ending at 1280, and three
     ''' rows 645 px apart (3 × 645 = 1935).
@@ -354,9 +354,9 @@ Public Class Form51
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
 
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         ' This computes 76 frames, from 0 to 375 degrees. Drawing reads frames j and j + 1, so j
         ' may go no higher than 74.
@@ -410,6 +410,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 2 To 2
 
@@ -423,6 +424,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
 
@@ -440,6 +442,7 @@ Public Class Form51
                 ' upper bound above 25 would make Color.FromArgb throw.
                 Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
         Next
 
@@ -454,9 +457,9 @@ Public Class Form51
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
 
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -508,6 +511,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 2 To 2
 
@@ -521,6 +525,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
 
@@ -536,6 +541,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
         Next
@@ -549,9 +555,9 @@ Public Class Form51
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
 
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -601,6 +607,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 2 To 2
 
@@ -614,6 +621,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
 
@@ -629,6 +637,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
             Wait(100)
@@ -1151,9 +1160,9 @@ Public Class Form51
     Public Sub kaiten1()
         Dim xed(75, 4), yed(75, 4), zed(75, 4) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         For k = 0 To 75
             ax = 5 * k
@@ -1200,6 +1209,7 @@ Public Class Form51
                 ' requires.
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
         Next
@@ -1213,9 +1223,9 @@ Public Class Form51
     Public Sub kaiten11zu()
         Dim xed(75, 4), yed(75, 4), zed(75, 4) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -1262,6 +1272,7 @@ Public Class Form51
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
                 PictureBox1.Image = img
+                blab.Dispose()
             Next
 
         Next
@@ -1273,9 +1284,9 @@ Public Class Form51
     Public Sub kaiten11()
         Dim xed(75, 4), yed(75, 4), zed(75, 4) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -1322,6 +1333,7 @@ Public Class Form51
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
                 PictureBox1.Image = img
+                blab.Dispose()
             Next
 
             Wait(100)
@@ -1514,9 +1526,9 @@ Public Class Form51
     Public Sub kaiten21zu()
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         Dim axw As Integer = ax
 
@@ -1572,6 +1584,7 @@ Public Class Form51
 
                 PictureBox1.Image = img
 
+                blab.Dispose()
             Next
 
         Next
@@ -1580,9 +1593,9 @@ Public Class Form51
     Public Sub kaiten21()
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         Dim axw As Integer = ax
 
@@ -1638,6 +1651,7 @@ Public Class Form51
 
                 PictureBox1.Image = img
 
+                blab.Dispose()
             Next
 
             Wait(100)
@@ -1651,9 +1665,9 @@ Public Class Form51
     Public Sub kaiten2()
         Dim xed(75, 25), yed(75, 25), zed(75, 25) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         For k = 0 To 75
             ax = 5 * k
@@ -1704,6 +1718,7 @@ Public Class Form51
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
 
+                blab.Dispose()
             Next
 
         Next
@@ -2144,9 +2159,9 @@ Public Class Form51
     Public Sub kaiten61zu()
         Dim xed(75, 40), yed(75, 40), zed(75, 40) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -2199,6 +2214,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 19 To 19
 
@@ -2212,6 +2228,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 20 To 37
 
@@ -2225,6 +2242,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
         Next
         PictureBox1.Image = img
@@ -2232,9 +2250,9 @@ Public Class Form51
     Public Sub kaiten61()
         Dim xed(75, 40), yed(75, 40), zed(75, 40) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
         Dim axw As Integer = ax
 
         For k = 0 To 75
@@ -2286,6 +2304,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 19 To 19
 
@@ -2299,6 +2318,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 20 To 37
 
@@ -2312,6 +2332,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
             Wait(100)
@@ -2325,9 +2346,9 @@ Public Class Form51
     Public Sub kaiten6()
         Dim xed(75, 40), yed(75, 40), zed(75, 40) As Integer
         Dim zer(3), zer1(3), zer2(3) As Integer
-        Dim ax As Integer = Integer.Parse(TextBox1.Text)
-        Dim ay As Integer = Integer.Parse(TextBox2.Text)
-        Dim az As Integer = Integer.Parse(TextBox3.Text)
+        Dim ax As Integer = Val(TextBox1.Text)
+        Dim ay As Integer = Val(TextBox2.Text)
+        Dim az As Integer = Val(TextBox3.Text)
 
         For k = 0 To 75
             ax = 5 * k
@@ -2378,6 +2399,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 19 To 19
 
@@ -2391,6 +2413,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
             For i = 20 To 37
 
@@ -2404,6 +2427,7 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
                 g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                blab.Dispose()
             Next
 
         Next
@@ -2689,13 +2713,14 @@ Public Class Form51
 
 
     ''' <summary>
-    ''' Setting TextBox1.Text runs its TextChanged check first. ap is re-read from TextBox4 on every
-    ''' change, and CInt throws if that box is empty or not numeric. Problems 3 and 5 share the
+    ''' Setting TextBox1.Text runs its TextChanged check first. TextBox4_TextChanged keeps ap at the
+    ''' last sweep in 0..355, and TextBox4 is set back to it on every change, so a box left empty or
+    ''' out of range does not reach the sweep. Problems 3 and 5 share the
     ''' problem 1 sweep, which reads only profile points 1 to 4.
     ''' </summary>
     Private Sub VScrollBar1_ValueChanged(sender As Object, e As EventArgs) Handles VScrollBar1.ValueChanged
         TextBox1.Text = VScrollBar1.Value
-        ap = CInt(TextBox4.Text)
+        TextBox4.Text = ap
         Select Case monnum
             Case 1
                 If zuhyouji = True Then
@@ -2744,7 +2769,7 @@ Public Class Form51
 
     Private Sub VScrollBar2_ValueChanged(sender As Object, e As EventArgs) Handles VScrollBar2.ValueChanged
         TextBox2.Text = VScrollBar2.Value
-        ap = CInt(TextBox4.Text)
+        TextBox4.Text = ap
         Select Case monnum
             Case 1
                 If zuhyouji = True Then
@@ -2791,7 +2816,7 @@ Public Class Form51
 
     Private Sub VScrollBar3_ValueChanged(sender As Object, e As EventArgs) Handles VScrollBar3.ValueChanged
         TextBox3.Text = VScrollBar3.Value
-        ap = CInt(TextBox4.Text)
+        TextBox4.Text = ap
         Select Case monnum
             Case 1
                 If zuhyouji = True Then
@@ -2859,8 +2884,8 @@ Public Class Form51
         ' 入力された値を整数に出来ないとき
         Dim intValue As Integer
         ' Empty text, for example after deleting every digit, also fails TryParse and shows this
-        ' message. The check only warns: the text stays in the box, and the kaiten routines call
-        ' Integer.Parse on it.
+        ' message. The check only warns: the text stays in the box, and the kaiten routines read
+        ' it with Val, which takes it as 0.
         If Integer.TryParse(TextBox1.Text, intValue) = False Then
             MessageBox.Show("入力値の形式が違います。" & vbLf & "入力は，-180以上,180以下の整数値")
             Return

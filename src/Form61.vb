@@ -51,9 +51,9 @@ Public Class Form61
     Sub idou2()
         Dim a(3), b(3), c(3) As Integer
         cx = 300 : cy = 300 : cz = 300
-        xx = Integer.Parse(TextBox4.Text) ' 底面の広さ
-        yy = Integer.Parse(TextBox8.Text) ' 底面の広さ
-        zz = Integer.Parse(TextBox7.Text) ' 高さ
+        xx = CInt(Val(TextBox4.Text)) ' 底面の広さ
+        yy = CInt(Val(TextBox8.Text)) ' 底面の広さ
+        zz = CInt(Val(TextBox7.Text)) ' 高さ
         '変換する空間座標の入力と代入
         x(0) = cx : y(0) = cy : z(0) = cz
         kx(1) = cx - xx : ky(1) = cy - yy : kz(1) = cz - zz
@@ -77,9 +77,9 @@ Public Class Form61
         kx(12) = cx + xx : ky(12) = cy : kz(12) = cz
         kx(13) = cx : ky(13) = cy - xx : kz(13) = cz
         kx(14) = cx : ky(14) = cy + xx : kz(14) = cz
-        Dim zzz As Integer = Integer.Parse(TextBox1.Text) ' 回転する軸を保存
-        Dim xxx As Integer = Integer.Parse(TextBox2.Text)
-        Dim yyy As Integer = Integer.Parse(TextBox3.Text)
+        Dim zzz As Integer = CInt(Val(TextBox1.Text)) ' 回転する軸を保存
+        Dim xxx As Integer = CInt(Val(TextBox2.Text))
+        Dim yyy As Integer = CInt(Val(TextBox3.Text))
         For n = 1 To 15
             a = Me.zturn(x(0), y(0), z(0), kx(n), ky(n), kz(n), zzz)
             x(n) = a(1) : y(n) = a(2) : z(n) = a(3)
@@ -166,9 +166,9 @@ Public Class Form61
         cx = 300 : cy = 300 : cz = 300
         ' xx, yy and zz are half-lengths. The box spans cx ± xx, so the starting value of 100
         ' gives a width of 200, from 200 to 400.
-        xx = Integer.Parse(TextBox4.Text) ' 底面の広さ
-        yy = Integer.Parse(TextBox8.Text) ' 底面の広さ
-        zz = Integer.Parse(TextBox7.Text) ' 高さ
+        xx = CInt(Val(TextBox4.Text)) ' 底面の広さ
+        yy = CInt(Val(TextBox8.Text)) ' 底面の広さ
+        zz = CInt(Val(TextBox7.Text)) ' 高さ
         '変換する空間座標の入力と代入
         x(0) = cx : y(0) = cy : z(0) = cz
         kx(1) = cx - xx : ky(1) = cy - yy : kz(1) = cz - zz
@@ -185,9 +185,9 @@ Public Class Form61
         kx(12) = cx + xx : ky(12) = cy : kz(12) = cz
         kx(13) = cx : ky(13) = cy - xx : kz(13) = cz
         kx(14) = cx : ky(14) = cy + xx : kz(14) = cz
-        Dim zzz As Integer = Integer.Parse(TextBox1.Text) ' 回転する軸を保存
-        Dim xxx As Integer = Integer.Parse(TextBox2.Text)
-        Dim yyy As Integer = Integer.Parse(TextBox3.Text)
+        Dim zzz As Integer = CInt(Val(TextBox1.Text)) ' 回転する軸を保存
+        Dim xxx As Integer = CInt(Val(TextBox2.Text))
+        Dim yyy As Integer = CInt(Val(TextBox3.Text))
         ' The three turns are applied in a fixed order, z then x then y, each about the centre
         ' x(0), y(0), z(0). Turns do not commute, so changing the order changes the picture for
         ' the same three angles. Each redraw starts again from kx, ky and kz, so CInt rounding
@@ -311,9 +311,9 @@ Public Class Form61
     Sub idou3()
         Dim a(3), b(3), c(3) As Integer
         cx = 300 : cy = 300 : cz = 300
-        xx = Integer.Parse(TextBox4.Text) ' 底面の広さ
-        yy = Integer.Parse(TextBox8.Text) ' 底面の広さ
-        zz = Integer.Parse(TextBox7.Text) ' 高さ
+        xx = CInt(Val(TextBox4.Text)) ' 底面の広さ
+        yy = CInt(Val(TextBox8.Text)) ' 底面の広さ
+        zz = CInt(Val(TextBox7.Text)) ' 高さ
         '変換する空間座標の入力と代入
         x(0) = cx : y(0) = cy : z(0) = cz
         kx(1) = cx - xx : ky(1) = cy - yy : kz(1) = cz - zz
@@ -333,9 +333,9 @@ Public Class Form61
         kx(12) = cx + xx : ky(12) = cy : kz(12) = cz
         kx(13) = cx : ky(13) = cy - xx : kz(13) = cz
         kx(14) = cx : ky(14) = cy + xx : kz(14) = cz
-        Dim zzz As Integer = Integer.Parse(TextBox1.Text) ' 回転する軸を保存
-        Dim xxx As Integer = Integer.Parse(TextBox2.Text)
-        Dim yyy As Integer = Integer.Parse(TextBox3.Text)
+        Dim zzz As Integer = CInt(Val(TextBox1.Text)) ' 回転する軸を保存
+        Dim xxx As Integer = CInt(Val(TextBox2.Text))
+        Dim yyy As Integer = CInt(Val(TextBox3.Text))
         For n = 1 To 15
             a = Me.zturn(x(0), y(0), z(0), kx(n), ky(n), kz(n), zzz)
             x(n) = a(1) : y(n) = a(2) : z(n) = a(3)
@@ -412,9 +412,9 @@ Public Class Form61
     Sub idou4()
         Dim a(3), b(3), c(3) As Integer
         cx = 300 : cy = 300 : cz = 300
-        xx = Integer.Parse(TextBox4.Text) ' 底面の広さ
-        yy = Integer.Parse(TextBox8.Text) ' 底面の広さ
-        zz = Integer.Parse(TextBox7.Text) ' 高さ
+        xx = CInt(Val(TextBox4.Text)) ' 底面の広さ
+        yy = CInt(Val(TextBox8.Text)) ' 底面の広さ
+        zz = CInt(Val(TextBox7.Text)) ' 高さ
         '変換する空間座標の入力と代入
         x(0) = cx : y(0) = cy : z(0) = cz
         kx(1) = cx - xx : ky(1) = cy - yy : kz(1) = cz - zz
@@ -449,9 +449,9 @@ Public Class Form61
             kz(h + 26) = CInt(cz + zz * Math.Sin(h * 9 / 180 * Math.PI))
         Next
 
-        Dim zzz As Integer = Integer.Parse(TextBox1.Text) ' 回転する軸を保存
-        Dim xxx As Integer = Integer.Parse(TextBox2.Text)
-        Dim yyy As Integer = Integer.Parse(TextBox3.Text)
+        Dim zzz As Integer = CInt(Val(TextBox1.Text)) ' 回転する軸を保存
+        Dim xxx As Integer = CInt(Val(TextBox2.Text))
+        Dim yyy As Integer = CInt(Val(TextBox3.Text))
         ' The loops run to 36 so that the arc points turn together with the corners.
         For n = 1 To 36
             a = Me.zturn(x(0), y(0), z(0), kx(n), ky(n), kz(n), zzz)
@@ -726,8 +726,8 @@ Public Class Form61
 
     ''' <summary>
     ''' Only keystrokes are filtered, and only in TextBox1-4. A "-" may be typed anywhere in the
-    ''' text. An empty box or a lone "-" still reaches Integer.Parse at the next redraw, which
-    ''' throws FormatException for them.
+    ''' text. The redraws read the boxes with Val, which takes an empty box or a lone "-" as 0 and
+    ''' stops at a "-" inside the digits.
     ''' </summary>
     Private Sub TextBox_KeyPress(sender As Object, e As KeyPressEventArgs) _
 Handles TextBox1.KeyPress, TextBox2.KeyPress, _

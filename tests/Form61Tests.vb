@@ -30,4 +30,24 @@ Public Class Form61Tests
         Next
         f.Close()
     End Sub
+
+    ''' <summary>
+    ''' A box left empty or holding only a minus sign counts as 0 when a bar redraws the figure.
+    ''' </summary>
+    <Fact>
+    Sub EmptyOrMinusBoxCountsAsZero()
+        Dim f = Forms.Form61
+        f.Show()
+        Press(f, "Button1")
+        f.TextBox1.Text = "0"
+        f.VScrollBar2.Value = 30
+        Dim zero = Picture(f)
+        For Each typed In {"", "-"}
+            f.TextBox1.Text = typed
+            f.VScrollBar2.Value = 0
+            f.VScrollBar2.Value = 30
+            Assert.True(Same(zero, Picture(f)))
+        Next
+        f.Close()
+    End Sub
 End Class

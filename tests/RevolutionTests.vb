@@ -104,6 +104,16 @@ Public Class RevolutionTests
             box4.Text = "90"
             Assert.Contains("入力値は0以上,355以下", Answer(Sub() box4.Text = "356", DialogResult.OK).Single())
             Assert.Equal(90, f.ap)
+            ' Boxes left empty do not stop the bars from redrawing: an empty angle counts as 0, and
+            ' the sweep box is set back to the sweep in use.
+            Press(f, "Button1")
+            Answer(Sub() box4.Text = "", DialogResult.OK)
+            Ctl(Of VScrollBar)(f, "VScrollBar1").Value = 10
+            Assert.Equal("90", box4.Text)
+            Answer(Sub() box1.Text = "", DialogResult.OK)
+            Dim before = Picture(f)
+            Ctl(Of VScrollBar)(f, "VScrollBar2").Value = 10
+            Assert.False(Same(before, Picture(f)))
             f.Close()
         Next
     End Sub
