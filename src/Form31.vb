@@ -178,7 +178,6 @@ Public Class Form31
         ' Slots 1-36, 37-72, 73-108 and 109-144 are four planes one cube apart. Within a plane, i
         ' + 6 * j gives column i (1 to 6) and row j (0 to 5). Slots above 144 stay at 0.
         Dim xx(200) As Integer, yy(200) As Integer, zz(200) As Integer
-        Dim cnt As Integer
         Dim hanni(3) As Integer
         Dim hanni1(3) As Integer
         Dim hanni2(3) As Integer
@@ -1376,7 +1375,7 @@ Public Class Form31
         senho(xx(6), yy(6), xx(10), yy(10), 2, (x5 + 2 * x3).ToString, 1)
         senho(xx(7), yy(7), xx(8), yy(8), 2, (y5 + 2 * x3).ToString, 1)
 
-        Dim koho, hodo, satei As Integer
+        Dim koho, hodo As Integer
         ' This is the volume times 3, kept whole. It adds the centre block x5 * y5 * z5, four side
         ' wedges totalling x3 * z5 * (x5 + y5), and four corner pyramids totalling 2/3 * x3 * x3 *
         ' z5. Example: x5 = y5 = 20, x3 = 5 and z5 = 10 give 18500, which is not divisible by 3,
@@ -1737,11 +1736,11 @@ Public Class Form31
     ''' </summary>
     Sub mon2()
         monnum = 2
-        Dim rr, rate As Integer
+        Dim rr As Integer
         Dim xx(15) As Integer
         Dim yy(15) As Integer
         hpen.DashPattern = {5, 5, 5, 5}
-        Dim x0, y0, h, kaku As Integer
+        Dim x0, y0 As Integer
         Dim rr1, rr2 As Single
         Dim n As Integer
         x0 = 300
@@ -1938,7 +1937,7 @@ Public Class Form31
     ''' degrees. Screen y grows downward, so kk + 90 turns clockwise on screen.
     ''' </summary>
     Sub rkaku(ByVal rx As Integer, ByVal ry As Integer, ByVal kk As Integer)
-        Dim x66, x67, x68, x69, y66, y67, y68, y69 As Integer
+        Dim x66, x67, x68, y66, y67, y68 As Integer
         x66 = rx - 20 * Math.Sin((kk - 90) / 180 * Math.PI)
         y66 = ry + 20 * Math.Cos((kk - 90) / 180 * Math.PI)
         x67 = rx - 20 * Math.Cos((kk - 90) / 180 * Math.PI)
@@ -1963,7 +1962,7 @@ Public Class Form31
         Dim xx(12) As Integer
         Dim yy(12) As Integer
         hpen.DashPattern = {5, 5, 5, 5}
-        Dim x0, y0, h, kaku As Integer
+        Dim x0, y0, h As Integer
         Dim rr1, rr2 As Single
         Dim n As Integer
         x0 = 300
@@ -1984,7 +1983,7 @@ Public Class Form31
 
         Dim menkei, kakumen, taimen As Integer
         Dim taka1, menkei1, taimen1 As Integer
-        Dim kakumen1, taimen2 As Integer
+        Dim taimen2 As Integer
 
         ' Half-base : height : side triple scaled by taimen2: 8-15-17 up to 2 times, 5-12-13 up to
         ' 3 times, 3-4-5 up to 5 times.

@@ -153,13 +153,10 @@ Public Class Form41
     End Sub
     Sub mon6()
         monnum = 6
-        Dim bunshi, bunbo, bunsum As Integer
+        Dim bunshi As Integer
         Dim nkx(10), nky(10), nkz(10) As Integer
-        Dim i, ix, ix2, iy, iy2, iz, iz2, an As Integer
-        Dim fx1, fy1, fxz1 As Integer
-        Dim x1, y1, z1, x2, y2, z2, x, y, z, an1, an2 As Integer
-        Dim tx1, ty1, tz1 As Integer
-        Dim fz1 As Integer
+        Dim i, ix, ix2, iy, iy2, iz, an As Integer
+        Dim x1, y1, x, y, z As Integer
         Dim zkx(3) As Integer
         ' mk picks one of several triangles, each made of two right triangles sharing the leg ix,
         ' which is the radius. ix2 is the upper part of the axis with slant iy2, and iy is the
@@ -333,7 +330,7 @@ Public Class Form41
     ''' Repeats the mon6 drawing from the stored fields without choosing new numbers.
     ''' </summary>
     Sub nagasa6()
-        Dim x, y, z, x1, y1, z1 As Integer
+        Dim x, z, x1, y1, z1 As Integer
         Dim nkx(4), nky(4), nkz(4) As Integer
         Dim pkx(3) As Integer
 
@@ -604,7 +601,7 @@ Public Class Form41
         Dim x, x1, y, y1, z, z1, an As Integer
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zkx(3) As Integer
-        Dim bunshi, bunbo, bunsum, bunshi2 As Integer
+        Dim bunshi, bunshi2 As Integer
         hpen.DashPattern = {5, 5, 5, 5}
 
         ' baip sets half the height and bai2p the hole radius, both in tenths of the outer pixel
@@ -915,7 +912,7 @@ Public Class Form41
     ''' </summary>
     Sub nagasa5()
 
-        Dim x, x1, y, y1, z, z1, z2, an As Integer
+        Dim x, x1, y, y1, z, z1, an As Integer
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zkx(3) As Integer
         hpen.DashPattern = {5, 5, 5, 5}
@@ -1169,7 +1166,7 @@ Public Class Form41
     ''' </summary>
     Sub ennagasa()
         Dim nkx(36), nky(36), nkz(36) As Integer
-        Dim x, y, z As Integer
+        Dim y, z As Integer
         Dim zkx(3) As Integer
         z = -90
 
@@ -1203,7 +1200,7 @@ Public Class Form41
         monnum = 4
         Dim nkx(36), nky(36), nkz(36) As Integer
         Dim bbb, bbb2 As Integer
-        Dim x, y, z As Integer
+        Dim y, z As Integer
         Dim zkx(3) As Integer
 
         cx = 300
@@ -1278,10 +1275,9 @@ Public Class Form41
         monnum = 2
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zan As Integer = rnd.Next(0, 36)
-        Dim bunshi, bunbo, bunsum, ns0, ns1, ns2, ns3, bbb3 As Integer
-        Dim x, y, z As Integer
+        Dim bunshi, ns0, ns1, ns2, ns3, bbb3 As Integer
+        Dim x, y As Integer
         Dim zkx(3) As Integer
-        Dim xke As Integer
 
         ' Each band of zan picks a right triangle with integer sides, given as radius : height :
         ' slant. The choices are 3:4:5, 4:3:5, 5:12:13, 8:15:17, 7:24:25 and 20:21:29, weighted by
@@ -1397,10 +1393,9 @@ Public Class Form41
         monnum = 3
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zan As Integer = rnd.Next(0, 36)
-        Dim bunshi, bunbo, bunsum, ns0, ns1, ns2, ns3, ns4, bbb3 As Integer
-        Dim x, y, z As Integer
+        Dim bunshi, ns0, ns1, ns2, ns3, bbb3 As Integer
+        Dim x, y As Integer
         Dim zkx(3) As Integer
-        Dim xke As Integer
 
         ' Uses the same ratio table as mon2, but the slanted side only covers the extra radius.
         ' The top radius is xxp and the bottom radius is yyp = 2 * xxp, so the slant spans a
@@ -1521,10 +1516,9 @@ Public Class Form41
     Sub mon1()
         monnum = 1
         Dim nkx(10), nky(10), nkz(10) As Integer
-        Dim bunshi, bunbo, bunsum, ns0, ns1, ns2, ns3, bbb3 As Integer
-        Dim x, y, z As Integer
+        Dim bunshi, ns0, ns1, ns2, bbb3 As Integer
+        Dim x, y As Integer
         Dim zkx(3) As Integer
-        Dim xke As Integer
 
         ' hhp is half the height and rrp is the radius, so height / radius = baip / 5, the same
         ' ratio as xxhp / xxp. When baip > 10 the smaller pixel radius is used, so the half height
@@ -1612,7 +1606,7 @@ Public Class Form41
     ''' problems 2 and 3.
     ''' </summary>
     Sub nagasa()
-        Dim x, x1, y, y1, z, z1, z2, an As Integer
+        Dim x, x1, y, z, an As Integer
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zkx(3) As Integer
 
