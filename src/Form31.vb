@@ -284,12 +284,11 @@ Public Class Form31
         g.DrawString("げた。1つの立体とみて表面積と体積を", fnt, Brushes.Black, 0, 40)
         g.DrawString("求めなさい。", fnt, Brushes.Black, 0, 80)
         g.DrawString("1段目1辺5個,2段目1辺3個,3段目1辺1個", fnts, Brushes.Black, 0, 520)
-        Dim aaaa As Integer = yyan
         Dim ban As Integer
         ' ban picks one of eight drawing orders from the ranges of the two angles. yyan ranges 180
         ' degrees apart share a row of this table. With the current random ranges this yields ban
         ' = 1. Angles outside -190 to 190 leave ban at 0, no case matches, and no cubes are drawn.
-        Select Case aaaa
+        Select Case yyan
             Case -190 To -91
                 Select Case xxan
                     Case -190 To -91

@@ -1199,7 +1199,7 @@ Public Class Form41
     Sub mon4()
         monnum = 4
         Dim nkx(36), nky(36), nkz(36) As Integer
-        Dim bbb, bbb2 As Integer
+        Dim bbb2 As Integer
         Dim y, z As Integer
         Dim zkx(3) As Integer
 
@@ -1254,8 +1254,7 @@ Public Class Form41
 
         PictureBox1.Image = img
         ' Sphere surface is 4πr².
-        bbb = 4 * y * y
-        monkota(7) = bbb
+        monkota(7) = 4 * y * y
         ' Sphere volume is 4r³ / 3 · π. When r is a multiple of 3 the numerator always divides by
         ' 3, and monkota(9) is 1. The fraction form with denominator 3 is reached only when r is
         ' not a multiple of 3. Example: r = 6 gives area 144π and volume 864 / 3 = 288π.
@@ -1275,7 +1274,7 @@ Public Class Form41
         monnum = 2
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zan As Integer = rnd.Next(0, 36)
-        Dim bunshi, ns0, ns1, ns2, ns3, bbb3 As Integer
+        Dim bunshi, ns0, ns1, ns2, ns3 As Integer
         Dim x, y As Integer
         Dim zkx(3) As Integer
 
@@ -1347,7 +1346,6 @@ Public Class Form41
         y = hhp
         a2p = ns0
         ns1 = xxp
-        bbb3 = yyp
         ns2 = xxhp
         ns3 = xyp
         For i = 1 To 4
@@ -1393,7 +1391,7 @@ Public Class Form41
         monnum = 3
         Dim nkx(10), nky(10), nkz(10) As Integer
         Dim zan As Integer = rnd.Next(0, 36)
-        Dim bunshi, ns0, ns1, ns2, ns3, bbb3 As Integer
+        Dim bunshi, ns0, ns1, ns2, ns3 As Integer
         Dim x, y As Integer
         Dim zkx(3) As Integer
 
@@ -1469,7 +1467,6 @@ Public Class Form41
         y = hhp
         a2p = ns0
         ns1 = xxp
-        bbb3 = yyp
         ns2 = xxhp
         ns3 = xyp
         For i = 1 To 4
@@ -1496,7 +1493,7 @@ Public Class Form41
 
         senho(nkx(1), nky(1), nkx(3), nky(3), 1, ns2.ToString, 1)
         senho(nkx(1), nky(1), nkx(2), nky(2), 1, ns1.ToString, 1)
-        senho(nkx(4), nky(4), nkx(3), nky(3), 1, bbb3.ToString, 1)
+        senho(nkx(4), nky(4), nkx(3), nky(3), 1, yyp.ToString, 1)
         senho(nkx(4), nky(4), nkx(2), nky(2), 2, ns3.ToString, 1)
 
         PictureBox1.Image = img
@@ -1516,7 +1513,7 @@ Public Class Form41
     Sub mon1()
         monnum = 1
         Dim nkx(10), nky(10), nkz(10) As Integer
-        Dim bunshi, ns0, ns1, ns2, bbb3 As Integer
+        Dim bunshi, ns0, ns1, ns2 As Integer
         Dim x, y As Integer
         Dim zkx(3) As Integer
 
@@ -1557,7 +1554,6 @@ Public Class Form41
         y = hhp
         a2p = ns0
         ns1 = xxp
-        bbb3 = yyp
         ns2 = xxhp
         ' Turning the x-z layout by -90° about the x axis makes the shape appear upright on
         ' screen. Every mon and redraw routine uses this same angle.
@@ -1585,7 +1581,7 @@ Public Class Form41
         rkaku3(nkx(3), nky(3), nkx(1), nky(1), nkx(2), nky(2))
         senho(nkx(1), nky(1), nkx(3), nky(3), 1, ns2.ToString, 1)
         senho(nkx(1), nky(1), nkx(2), nky(2), 1, ns1.ToString, 1)
-        senho(nkx(4), nky(4), nkx(3), nky(3), 1, bbb3.ToString, 1)
+        senho(nkx(4), nky(4), nkx(3), nky(3), 1, yyp.ToString, 1)
 
         PictureBox1.Image = img
         Button10.Show()
