@@ -408,9 +408,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 2 To 2
 
@@ -422,9 +422,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
 
@@ -440,9 +440,9 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 ' 50 - i * 2 must stay between 0 and 255. With i up to 22 it is at least 6; an
                 ' upper bound above 25 would make Color.FromArgb throw.
-                Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
         Next
 
@@ -509,9 +509,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 2 To 2
 
@@ -523,9 +523,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
 
@@ -539,9 +539,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
         Next
@@ -605,9 +605,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 2 To 2
 
@@ -619,9 +619,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, 50, 50))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
 
@@ -635,9 +635,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, 0, 50 - i * 2, 0))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
             Wait(100)
@@ -1207,9 +1207,9 @@ Public Class Form51
                 point1(3).Y = yed(j + 1, i)
                 ' j * 2 reaches 142 at j = 71, which is inside the 0 to 255 range Color.FromArgb
                 ' requires.
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
         Next
@@ -1269,10 +1269,10 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
                 PictureBox1.Image = img
-                blab.Dispose()
+                b1.Dispose()
             Next
 
         Next
@@ -1330,10 +1330,10 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 50, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
                 PictureBox1.Image = img
-                blab.Dispose()
+                b1.Dispose()
             Next
 
             Wait(100)
@@ -1579,12 +1579,12 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
 
                 PictureBox1.Image = img
 
-                blab.Dispose()
+                b1.Dispose()
             Next
 
         Next
@@ -1646,12 +1646,12 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
 
                 PictureBox1.Image = img
 
-                blab.Dispose()
+                b1.Dispose()
             Next
 
             Wait(100)
@@ -1715,10 +1715,10 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
 
-                blab.Dispose()
+                b1.Dispose()
             Next
 
         Next
@@ -2212,9 +2212,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 19 To 19
 
@@ -2226,9 +2226,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 20 To 37
 
@@ -2240,9 +2240,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
         Next
         PictureBox1.Image = img
@@ -2302,9 +2302,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 19 To 19
 
@@ -2316,9 +2316,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 20 To 37
 
@@ -2330,9 +2330,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
             Wait(100)
@@ -2397,9 +2397,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, 0, i * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 19 To 19
 
@@ -2411,9 +2411,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(50, i * 2, j * 2, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
             For i = 20 To 37
 
@@ -2425,9 +2425,9 @@ Public Class Form51
                 point1(2).Y = yed(j + 1, 1 + i)
                 point1(3).X = xed(j + 1, i)
                 point1(3).Y = yed(j + 1, i)
-                Dim blab As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
-                g.FillPolygon(blab, point1, Drawing2D.FillMode.Winding)
-                blab.Dispose()
+                Dim b1 As New SolidBrush(Color.FromArgb(30, j * 2, 0, 100))
+                g.FillPolygon(b1, point1, Drawing2D.FillMode.Winding)
+                b1.Dispose()
             Next
 
         Next
