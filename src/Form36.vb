@@ -1423,27 +1423,27 @@ Public Class Form36
     ''' until the next scroll.
     ''' </summary>
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
-        Dim iTest As Integer
+        Dim kakudo As Integer
         ' This check is needed even with the KeyPress filter, because that filter lets '-' in
         ' anywhere and never sees pasted text.
-        If Integer.TryParse(TextBox1.Text, iTest) = False Then
+        If Integer.TryParse(TextBox1.Text, kakudo) = False Then
             MessageBox.Show("入力値の形式が違います。" & vbLf & "入力は，-180以上,180以下の整数値")
             Exit Sub       ' 数値に変換できないときは処理を中止
         Else
-            ' iTest にはTextBox1.Textを数値に変換したものが格納されている。
-            If iTest < -180 Or iTest > 180 Then
+            ' kakudo にはTextBox1.Textを数値に変換したものが格納されている。
+            If kakudo < -180 Or kakudo > 180 Then
                 MessageBox.Show("入力値は-180以上,180以下")
                 Exit Sub
             End If
         End If
 
 
-        If Integer.TryParse(TextBox2.Text, iTest) = False Then
+        If Integer.TryParse(TextBox2.Text, kakudo) = False Then
             MessageBox.Show("入力値の形式が違います。" & vbLf & "入力は，-180以上,180以下の整数値")
             Exit Sub       ' 数値に変換できないときは処理を中止
         Else
-            ' iTest にはTextBox2.Textを数値に変換したものが格納されている。
-            If iTest < -180 Or iTest > 180 Then
+            ' kakudo にはTextBox2.Textを数値に変換したものが格納されている。
+            If kakudo < -180 Or kakudo > 180 Then
                 MessageBox.Show("入力値は-180以上,180以下")
                 Exit Sub
             End If
